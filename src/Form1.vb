@@ -1,0 +1,34 @@
+Public Class Form1
+    Private counter As Integer = 0
+    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
+        ' Every keystroke rebuilds the URL and starts a new load.
+        PictureBox1.ImageLocation = ("http://www.minecraft.net/skin/" & TextBox1.Text & ".png")
+    End Sub
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+    End Sub
+
+    Private Sub btn_saveSkin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_saveSkin.Click
+        If PictureBox1.Image Is Nothing Then
+            MessageBox.Show("No skin has been loaded")
+            Return
+        End If
+        ' The relative name resolves against the current working directory. The counter restarts
+        ' at 0 each run, so earlier savedSkin0.png, savedSkin1.png and so on are overwritten.
+        PictureBox1.Image.Save("savedSkin" & counter & ".png", System.Drawing.Imaging.ImageFormat.Png)
+        MessageBox.Show("Skin has been saved")
+        ' Increments only after Save returns, so a save that throws leaves the number for the next
+        ' attempt.
+        counter += 1
+    End Sub
+
+    Private Sub btn_exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_exit.Click
+        Me.Close()
+    End Sub
+
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+        System.Diagnostics.Process.Start("http://skinsmith.example/")
+    End Sub
+
+End Class
