@@ -1,8 +1,18 @@
 Public Class Form1
     Private counter As Integer = 0
+    Private loading As Boolean = False
     Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
-        ' Every keystroke rebuilds the URL and starts a new load.
-        PictureBox1.ImageLocation = ("http://www.minecraft.net/skin/" & TextBox1.Text & ".png")
+        ' A keystroke starts a load from the URL built for the name, unless a load still runs or the URL is
+        ' the one loaded last; PictureBox1_LoadCompleted calls this again when the running load ends.
+        Dim url As String = My.Settings.SkinUrl & TextBox1.Text & ".png"
+        If loading OrElse url = PictureBox1.ImageLocation Then Return
+        loading = True
+        PictureBox1.ImageLocation = url
+    End Sub
+
+    Private Sub PictureBox1_LoadCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles PictureBox1.LoadCompleted
+        loading = False
+        TextBox1_TextChanged(sender, e)
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -1,0 +1,88 @@
+Public Class LookupTests
+    Implements IDisposable
+
+    Private Const Name As String = "slowpoke"
+    Private ReadOnly skin As New Bitmap(64, 32)
+    Private ReadOnly server As New Net.HttpListener()
+    Private ReadOnly form As New minecraftSkingrabber.Form1()
+
+    ' Serves the skin as http://127.0.0.1:PORT/skin/slowpoke.png and 404 for other names, each answer
+    ' after a pause that lets typed keys overlap loads; the program's SkinUrl points at it.
+    Public Sub New()
+        For x = 0 To 63
+            For y = 0 To 31
+                skin.SetPixel(x, y, Color.FromArgb(255, x * 4, y * 8, 128))
+            Next
+        Next
+        Dim png As New IO.MemoryStream()
+        skin.Save(png, Imaging.ImageFormat.Png)
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim address = "http://127.0.0.1:" & CType(probe.LocalEndpoint, Net.IPEndPoint).Port & "/"
+        probe.Stop()
+        server.Prefixes.Add(address)
+        server.Start()
+        Dim serve As New Threading.Thread(
+            Sub()
+                Try
+                    Do
+                        Dim request = server.GetContext()
+                        Threading.Thread.Sleep(1000)
+                        If request.Request.Url.AbsolutePath = "/skin/" & Name & ".png" Then
+                            request.Response.OutputStream.Write(png.ToArray(), 0, CInt(png.Length))
+                        Else
+                            request.Response.StatusCode = 404
+                        End If
+                        request.Response.Close()
+                    Loop
+                Catch ex As Exception ' the listener was closed
+                End Try
+            End Sub) With {.IsBackground = True}
+        serve.Start()
+        minecraftSkingrabber.My.MySettings.Default("SkinUrl") = address & "skin/"
+        form.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        form.Dispose()
+        server.Close()
+    End Sub
+
+    Private Function SkinShown() As Boolean
+        Return WaitFor(Function() form.PictureBox1.Image IsNot Nothing AndAlso form.PictureBox1.Image.Width = 64)
+    End Function
+
+    Private Sub AssertSkinPixels(picture As Image)
+        Dim shown As New Bitmap(picture)
+        Assert.Equal(skin.Size, shown.Size)
+        For x = 0 To 63
+            For y = 0 To 31
+                Assert.Equal(skin.GetPixel(x, y).ToArgb(), shown.GetPixel(x, y).ToArgb())
+            Next
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub NameTypedKeyByKeyEndsWithItsSkin()
+        For Each key In Name
+            form.TextBox1.AppendText(key)
+            WaitFor(Function() False, 50)
+        Next
+        Assert.True(SkinShown())
+        AssertSkinPixels(form.PictureBox1.Image)
+    End Sub
+
+    <Fact>
+    Public Sub SaveTwiceWritesNumberedFilesWithTheSkin()
+        Environment.CurrentDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+        form.TextBox1.Text = Name
+        Assert.True(SkinShown())
+        For Each saved In {"savedSkin0.png", "savedSkin1.png"}
+            Assert.False(IO.File.Exists(saved))
+            Assert.True(ClickClosingMessageBox(form.btn_saveSkin))
+            Using file = Image.FromFile(saved)
+                AssertSkinPixels(file)
+            End Using
+        Next
+    End Sub
+End Class
