@@ -12,6 +12,12 @@ Friend Module FormDriver
         Return done()
     End Function
 
+    ' Makes a new empty folder the working directory, where Save Skin writes, and returns it.
+    Function UseNewWorkingFolder() As String
+        Environment.CurrentDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+        Return Environment.CurrentDirectory
+    End Function
+
     ' Clicks the button and tells whether a message box opened; a timer closes the box.
     Function ClickClosingMessageBox(button As Button) As Boolean
         Dim opened = False
@@ -49,8 +55,7 @@ Public Class FormTests
 
     <Fact>
     Public Sub SaveWithNoSkinShowsMessageAndWritesNothing()
-        Dim folder = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
-        Environment.CurrentDirectory = folder
+        Dim folder = UseNewWorkingFolder()
         Using form As New minecraftSkingrabber.Form1()
             form.Show()
             Assert.True(ClickClosingMessageBox(form.btn_saveSkin))

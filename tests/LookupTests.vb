@@ -14,8 +14,9 @@ Public Class LookupTests
                 skin.SetPixel(x, y, Color.FromArgb(255, x * 4, y * 8, 128))
             Next
         Next
-        Dim png As New IO.MemoryStream()
-        skin.Save(png, Imaging.ImageFormat.Png)
+        Dim stream As New IO.MemoryStream()
+        skin.Save(stream, Imaging.ImageFormat.Png)
+        Dim png = stream.ToArray()
         Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         probe.Start()
         Dim address = "http://127.0.0.1:" & CType(probe.LocalEndpoint, Net.IPEndPoint).Port & "/"
@@ -29,7 +30,7 @@ Public Class LookupTests
                         Dim request = server.GetContext()
                         Threading.Thread.Sleep(1000)
                         If request.Request.Url.AbsolutePath = "/skin/" & Name & ".png" Then
-                            request.Response.OutputStream.Write(png.ToArray(), 0, CInt(png.Length))
+                            request.Response.OutputStream.Write(png, 0, png.Length)
                         Else
                             request.Response.StatusCode = 404
                         End If
@@ -74,7 +75,7 @@ Public Class LookupTests
 
     <Fact>
     Public Sub SaveTwiceWritesNumberedFilesWithTheSkin()
-        Environment.CurrentDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+        UseNewWorkingFolder()
         form.TextBox1.Text = Name
         Assert.True(SkinShown())
         For Each saved In {"savedSkin0.png", "savedSkin1.png"}
