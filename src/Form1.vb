@@ -20,12 +20,15 @@ Public Class Form1
     End Sub
 
     Private Sub btn_saveSkin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_saveSkin.Click
-        If PictureBox1.Image Is Nothing Then
+        If PictureBox1.Image Is Nothing OrElse PictureBox1.Image Is PictureBox1.InitialImage OrElse PictureBox1.Image Is PictureBox1.ErrorImage Then
             MessageBox.Show("No skin has been loaded")
             Return
         End If
         ' The relative name resolves against the current working directory. The counter restarts
-        ' at 0 each run, so earlier savedSkin0.png, savedSkin1.png and so on are overwritten.
+        ' at 0 each run and skips the numbers of files already there, so none is overwritten.
+        Do While IO.File.Exists("savedSkin" & counter & ".png")
+            counter += 1
+        Loop
         PictureBox1.Image.Save("savedSkin" & counter & ".png", System.Drawing.Imaging.ImageFormat.Png)
         MessageBox.Show("Skin has been saved")
         ' Increments only after Save returns, so a save that throws leaves the number for the next

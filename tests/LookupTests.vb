@@ -85,5 +85,25 @@ Public Class LookupTests
                 AssertSkinPixels(file)
             End Using
         Next
+        ' A later run in the same folder keeps the files there and writes the next number.
+        Using later As New minecraftSkingrabber.Form1()
+            later.Show()
+            later.TextBox1.Text = Name
+            Assert.True(WaitFor(Function() later.PictureBox1.Image IsNot Nothing AndAlso later.PictureBox1.Image.Width = 64))
+            Assert.True(ClickClosingMessageBox(later.btn_saveSkin))
+        End Using
+        Using file = Image.FromFile("savedSkin2.png")
+            AssertSkinPixels(file)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SaveWhileLoadingOrWithNoSkinWritesNothing()
+        Dim folder = UseNewWorkingFolder()
+        form.TextBox1.Text = "nobody"
+        Assert.True(ClickClosingMessageBox(form.btn_saveSkin))
+        Assert.True(WaitFor(Function() form.PictureBox1.Image Is form.PictureBox1.ErrorImage))
+        Assert.True(ClickClosingMessageBox(form.btn_saveSkin))
+        Assert.Empty(IO.Directory.GetFiles(folder, "savedSkin*"))
     End Sub
 End Class
