@@ -49,8 +49,8 @@ Public Class LookupTests
         server.Close()
     End Sub
 
-    Private Function SkinShown() As Boolean
-        Return WaitFor(Function() form.PictureBox1.Image IsNot Nothing AndAlso form.PictureBox1.Image.Width = 64)
+    Private Shared Function SkinShown(box As PictureBox) As Boolean
+        Return WaitFor(Function() box.Image IsNot Nothing AndAlso box.Image.Width = 64)
     End Function
 
     Private Sub AssertSkinPixels(picture As Image)
@@ -69,7 +69,7 @@ Public Class LookupTests
             form.TextBox1.AppendText(key)
             WaitFor(Function() False, 50)
         Next
-        Assert.True(SkinShown())
+        Assert.True(SkinShown(form.PictureBox1))
         AssertSkinPixels(form.PictureBox1.Image)
     End Sub
 
@@ -77,7 +77,7 @@ Public Class LookupTests
     Public Sub SaveTwiceWritesNumberedFilesWithTheSkin()
         UseNewWorkingFolder()
         form.TextBox1.Text = Name
-        Assert.True(SkinShown())
+        Assert.True(SkinShown(form.PictureBox1))
         For Each saved In {"savedSkin0.png", "savedSkin1.png"}
             Assert.False(IO.File.Exists(saved))
             Assert.True(ClickClosingMessageBox(form.btn_saveSkin))
@@ -89,7 +89,7 @@ Public Class LookupTests
         Using later As New minecraftSkingrabber.Form1()
             later.Show()
             later.TextBox1.Text = Name
-            Assert.True(WaitFor(Function() later.PictureBox1.Image IsNot Nothing AndAlso later.PictureBox1.Image.Width = 64))
+            Assert.True(SkinShown(later.PictureBox1))
             Assert.True(ClickClosingMessageBox(later.btn_saveSkin))
         End Using
         Using file = Image.FromFile("savedSkin2.png")
